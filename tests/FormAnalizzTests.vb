@@ -73,6 +73,8 @@ Public Class FormAnalizzTests
         Assert.AreEqual(Color.Red, Found("probl").ForeColor)
         Assert.AreEqual("Sono stati rilevati dei problemi", Found("stat").Text)
         Assert.IsTrue(Found("elimina").Enabled)
+        ' The scan only reads: it creates no key that was not there.
+        Assert.IsNull(Registry.LocalMachine.OpenSubKey(StubKey))
     End Sub
 
     <Test>
@@ -136,12 +138,34 @@ Public Class FormAnalizzTests
         Dim log As String = Found("log").Text
         StringAssert.Contains("ktd32.atm eliminato.", log)
         StringAssert.Contains("Winlogon corretta", log)
-        ' With all five earlier registry fixes applied the bar is full before the last step.
-        StringAssert.Contains("Condivisione Rete riportata allo stato originale." & ControlChars.CrLf & "[ERRORE: ", log)
+        StringAssert.DoesNotContain("[ERRORE", log)
 
         CType(Found("analizz"), Button).PerformClick()
         Assert.AreEqual("0", Found("probl").Text)
         Assert.AreEqual("Nessun problema rilevato!", Found("stat").Text)
         Assert.IsFalse(Found("elimina").Enabled)
+    End Sub
+
+    Private Sub Chattr(flag As String, path As String)
+        Process.Start(New ProcessStartInfo("chattr", flag & " " & path) With {.UseShellExecute = False}).WaitForExit()
+    End Sub
+
+    <Test>
+    Public Sub FixGoesOnPastAFileItCannotDelete()
+        Plant("system32/fservice.exe", "ktd32.atm")
+        ' The immutable attribute makes the deletion fail, even for root.
+        Dim locked As String = Path.Combine(windir, "system32/fservice.exe")
+        Chattr("+i", locked)
+        Try
+            CType(Found("analizz"), Button).PerformClick()
+            CType(Found("elimina"), Button).PerformClick()
+        Finally
+            Chattr("-i", locked)
+        End Try
+
+        Assert.IsFalse(File.Exists(Path.Combine(windir, "ktd32.atm")))
+        StringAssert.Contains("[ERRORE]: ", Found("log").Text)
+        ' Neither the scan nor the fix creates a key that was not there.
+        Assert.IsNull(Registry.LocalMachine.OpenSubKey(StubKey))
     End Sub
 End Class
